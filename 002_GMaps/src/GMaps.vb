@@ -351,7 +351,7 @@ Public Class GMaps
         Dim iX As Integer
         'MyPlace
         iPt(0) = _MyPlace
-        If DefPlaces > 0 Then
+        If (DefPlaces And 1) > 0 Then
             iPt(1) = Places(0, 0)
             iPt(2) = Places(0, 1)
             iPt(3) = Places(0, 2)
