@@ -8,7 +8,8 @@ mode=${1:-test}
 port=${GEO_PORT:-18089}
 
 pkgs="mono-runtime mono-devel libmono-system-windows-forms4.0-cil libmono-system-xml-linq4.0-cil xvfb xauth"
-if ! dpkg -s $pkgs >/dev/null 2>&1; then
+installed=$(dpkg-query -W -f='${db:Status-Status}\n' $pkgs 2>/dev/null | grep -c '^installed$' || true)
+if [ "$installed" != "$(echo $pkgs | wc -w)" ]; then
   apt-get update -q
   DEBIAN_FRONTEND=noninteractive apt-get install -y -q --no-install-recommends $pkgs
 fi
