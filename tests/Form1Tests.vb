@@ -1,8 +1,4 @@
 Public Class Form1Tests
-    Private Function Box(ByVal F As Form, ByVal Name As String) As String
-        Return Find(Of Control)(F, Name).Text
-    End Function
-
     <Fact>
     Public Sub PredefinedItemsFillTheBoxesInTheCulture()
         For Each Culture In {"en-US", "pt-PT"}

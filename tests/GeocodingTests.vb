@@ -2,12 +2,8 @@
 Public Class GeocodingTests
     Private Messages As List(Of String)
 
-    Private Function Box(ByVal F As Form, ByVal Name As String) As String
-        Return Find(Of Control)(F, Name).Text
-    End Function
-
     ' Clicks a Form1 button, keeping the messages it showed.
-    Private Sub Press(ByVal F As Form, ByVal Button As String)
+    Private Sub Push(ByVal F As Form, ByVal Button As String)
         Messages = Dialogs(Sub() Click(F, Button))
     End Sub
 
@@ -35,19 +31,19 @@ Public Class GeocodingTests
             Sub()
                 Using F = ShowForm1()
                     Find(Of RadioButton)(F, "rbData1").Checked = True
-                    Press(F, "bSimpleAddr2Coord")
+                    Push(F, "bSimpleAddr2Coord")
                     Assert.Empty(Messages)
                     Assert.Equal({"OK", "ROOFTOP", Exemplo, "38.734610", "-9.145080"},
                                  {Box(F, "xRetStat"), Box(F, "xRetAccu"), Box(F, "xRetAddr"), Box(F, "xRetLat"), Box(F, "xRetLng")})
 
                     Click(F, "bClear")
-                    Press(F, "bSimpleAddr2Coord")
+                    Push(F, "bSimpleAddr2Coord")
                     Assert.Equal({"Type any Address element(s)"}, Messages)
                     Assert.Same(Find(Of Control)(F, "xAddress"), F.ActiveControl)
 
                     Find(Of Control)(F, "xName").Focus()
                     Find(Of Control)(F, "xCity").Text = "Atlantis"
-                    Press(F, "bSimpleAddr2Coord")
+                    Push(F, "bSimpleAddr2Coord")
                     Assert.Equal({"Incorrect Data." & vbCr & "Verify Address/City/Country/etc..."}, Messages)
                     Assert.Equal({"ZERO_RESULTS", ""}, {Box(F, "xRetStat"), Box(F, "xRetLat")})
                     Assert.Same(Find(Of Control)(F, "xAddress"), F.ActiveControl)
@@ -61,24 +57,24 @@ Public Class GeocodingTests
             Sub()
                 Using F = ShowForm1()
                     Find(Of RadioButton)(F, "rbData5").Checked = True
-                    Press(F, "bSimpleCoord2Addr")
+                    Push(F, "bSimpleCoord2Addr")
                     Assert.Empty(Messages)
                     Assert.Equal({"OK", Jeronimos, "38,696940", "-9,206365"}, {Box(F, "xRetStat"), Box(F, "xRetAddr"), Box(F, "xRetLat"), Box(F, "xRetLng")})
 
                     Find(Of Control)(F, "xLat").Text = ""
-                    Press(F, "bSimpleCoord2Addr")
+                    Push(F, "bSimpleCoord2Addr")
                     Assert.Equal({"Type Latitude (Decimal Degrees)"}, Messages)
                     Assert.Same(Find(Of Control)(F, "xLat"), F.ActiveControl)
 
                     Find(Of Control)(F, "xLat").Text = "38,7"
                     Find(Of Control)(F, "xLng").Text = ""
-                    Press(F, "bSimpleCoord2Addr")
+                    Push(F, "bSimpleCoord2Addr")
                     Assert.Equal({"Type Longitude (Decimal Degrees)"}, Messages)
                     Assert.Same(Find(Of Control)(F, "xLng"), F.ActiveControl)
 
                     Find(Of Control)(F, "xLat").Text = "0"
                     Find(Of Control)(F, "xLng").Text = "0"
-                    Press(F, "bSimpleCoord2Addr")
+                    Push(F, "bSimpleCoord2Addr")
                     Assert.Equal({"Incorrect Data." & vbCr & "Verify Latitude/Longitude..."}, Messages)
                     Assert.Same(Find(Of Control)(F, "xLat"), F.ActiveControl)
                 End Using
@@ -107,18 +103,18 @@ Public Class GeocodingTests
             Sub()
                 Using F = ShowForm1()
                     Find(Of RadioButton)(F, "rbData1").Checked = True
-                    Press(F, "bDefineMyPlace")
+                    Push(F, "bDefineMyPlace")
                     Assert.Equal({Event1(False, 1, -1, Exemplo, "38.734610", "-9.145080", "ROOFTOP")}, Messages)
                     Find(Of RadioButton)(F, "rbData2").Checked = True
-                    Press(F, "bDefinePlace2")
+                    Push(F, "bDefinePlace2")
                     Assert.Equal({Event1(False, 2, -1, Modelo, "38.710930", "-9.146840", "RANGE_INTERPOLATED")}, Messages)
                     Find(Of RadioButton)(F, "rbData5").Checked = True
-                    Press(F, "bAddWayPoint")
+                    Push(F, "bAddWayPoint")
                     Assert.Equal({Event1(False, 0, 0, Jeronimos, "38.696940", "-9.206365", "ROOFTOP")}, Messages)
                     Assert.Equal({ChrW(254), ChrW(254), "1"}, {Box(F, "LDef1"), Box(F, "LDef2"), Box(F, "LDef3")})
 
                     Find(Of Control)(F, "xName").Text = "Monument"
-                    Press(F, "bAddWayPoint")
+                    Push(F, "bAddWayPoint")
                     Assert.Equal({"Coordinates 38.696940 / -9.206365 already exist as WayPoint"}, Messages)
                     Assert.Equal({"1", "", "38.696940"}, {Box(F, "LDef3"), Box(F, "xAddress"), Box(F, "xLat")})
                     Assert.Equal({"MyPlace|Northwind Trading|38.734610|-9.145080|" & Exemplo, "Place2|Jane Doe|38.710930|-9.146840|" & Modelo,

@@ -7,6 +7,10 @@ Module Ui
         Return CType(Parent.Controls.Find(Name, True)(0), T)
     End Function
 
+    Public Function Box(ByVal Parent As Control, ByVal Name As String) As String
+        Return Find(Of Control)(Parent, Name).Text
+    End Function
+
     Private Sub Raise(ByVal Ctl As Control, ByVal OnEvent As String, ByVal e As EventArgs)
         GetType(Control).GetMethod(OnEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Ctl, {e})
     End Sub
