@@ -4,7 +4,7 @@ Public Class Form1Tests
         For Each Culture In {"en-US", "pt-PT"}
             InCulture(Culture,
                 Sub()
-                    Dim Sep = CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator
+                    Dim Sep = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
                     Using F = ShowForm1()
                         Find(Of RadioButton)(F, "rbData1").Checked = True
                         Assert.Equal({"Northwind Trading", "Avenida Exemplo, 1", "Lisboa", "Portugal", ""}, {Box(F, "xName"), Box(F, "xAddress"), Box(F, "xCity"), Box(F, "xCountry"), Box(F, "xLat")})
@@ -78,6 +78,7 @@ Public Class Form1Tests
                     Assert.Equal("-9.14", G.Str2DSCulture("-9,14"))
                     Assert.Equal("38° 44' 38.00'' N", G.Coord2DMS("38.7438882", True))
                     Assert.Equal("09° 08' 30.46'' W", G.Coord2DMS("-9.141795", False))
+                    Assert.Equal("100° 30' 00.00'' E", G.Coord2DMS("100.5", False))
                     Assert.Equal("", G.Coord2DMS("5", True))
                 End Using
             End Sub)

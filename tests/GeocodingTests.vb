@@ -146,9 +146,14 @@ Public Class GeocodingTests
                     Assert.Equal("8", Place(G, 0, "W9", "OCEANARIO"))
                     Assert.Equal({"Cannot define more than 8 WayPoints"}, Messages)
                     Assert.Equal("1", Place(G, 3, "X", "OCEANARIO"))
+                    Dialogs(Sub() Click(G, "BxMyPlace"))
                     G.Clear()
                     Assert.Equal("0", Place(G, 1, "Home", "AVENIDA EXEMPLO"))
                     Assert.Equal("4", Place(G, 0, "W1", "OCEANARIO"))
+                    Assert.Equal("0", Place(G, 2, "Office", "TRAVESSA MODELO"))
+                    ' The page never loads under Mono, so LoadGMaps fails after it has set the counts.
+                    Record.Exception(Sub() G.LoadGMaps())
+                    Assert.Equal("0", Place(G, 0, "W1", "OCEANARIO"))
                 End Using
             End Sub)
     End Sub
@@ -166,6 +171,8 @@ Public Class GeocodingTests
                     Assert.Equal({Event1(True, 0, 0, "Praça do Comércio, 1100-148 Lisboa, Portugal", "38,707512", "-9,136591", "GEOMETRIC_CENTER")}, Messages)
                     Messages = Dialogs(Sub() G.GetAdjust(2, 0, "38.75", "-9.1848"))
                     Assert.Equal("Adjusted: True" & vbCr & "Type: 2", Messages.Single().Substring(0, 22))
+                    Messages = Dialogs(Sub() G.GetAdjust(0, 1, "0", "0"))
+                    Assert.Equal({"Incorrect Data." & vbCr & "Verify Latitude/Longitude..."}, Messages)
                     Assert.Equal({"Place2|Office|38,752678|-9,184674|Estádio da Luz, Avenida Eusébio da Silva Ferreira, 1500-313 Lisboa, Portugal",
                                   "WayPoint 1|W1|38,707512|-9,136591|Praça do Comércio, 1100-148 Lisboa, Portugal"}, ListOfPoints(G).Skip(1).Take(2))
                 End Using

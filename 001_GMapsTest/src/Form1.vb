@@ -2,7 +2,7 @@ Public Class Form1
     ''' <summary>
     ''' This is read once when the form is created, and the Lat/Lng key filter checks against it.
     ''' </summary>
-    Dim Culture_Dec_Separator As Char = Globalization.CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator
+    Dim Culture_Dec_Separator As Char = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
     Dim DefPlaces As Byte = 0               '0=No Places defined yet ; 1=MyPlace defined; 2=Place2 defined ; 3=Both definned
     Dim WP_Count As Byte = 0                '0=No WayPoints yet; Otherwise number of entries so far
     Dim Prev_WinState As FormWindowState

@@ -18,7 +18,7 @@ Public Class GMaps
     Private RouteBack As Boolean = False ' Last route searched was 'X2My'
     Private Loading As Boolean = True '    Variable to avoid events till fully loaded
     '
-    Private Dec_Separator As Char = CType(CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator, Char)
+    Private Dec_Separator As Char = CType(CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, Char)
     '       Default Parent Form properties, updated on 'LoadGMaps...'
     Private Prev_WinState As FormWindowState
     Private Prev_CtrlBox As Boolean
@@ -57,8 +57,9 @@ Public Class GMaps
     Public Sub Clear()
         DefPlaces = 0
         WP_Count = 0
-        ' ReDim without Preserve empties both arrays; PlacesFromParent and WP_FromParent are left
-        ' as they are.
+        ' The parent totals are reset too, since LoadGMaps restores the counts from them; the
+        ' parent may pass places and waypoints again.
+        PlacesFromParent = 0 : WP_FromParent = 0 : ParentFlag = 1
         ReDim Places(1, 3)
         ReDim WayPts(7, 3)
     End Sub
@@ -280,7 +281,7 @@ Public Class GMaps
         iSec = CType(Int(DivD), Integer)
         Prt = DivD - iSec
         Sec1 = CType(Prt * 60, Single)
-        DMS = Microsoft.VisualBasic.Right("0" & iDeg.ToString, 2) & "° " & Microsoft.VisualBasic.Right("0" & iSec.ToString, 2) & "' " & Format(Sec1, "00.00") & "'' " & NO_EW
+        DMS = Format(iDeg, "00") & "° " & Microsoft.VisualBasic.Right("0" & iSec.ToString, 2) & "' " & Format(Sec1, "00.00") & "'' " & NO_EW
         Return DMS
     End Function
     ' GetAdjust - for Adjust the position of a 'Place' or any 'WayPoint', and show the new 'Address' on Form, etc...
@@ -291,6 +292,8 @@ Public Class GMaps
         Dim Idx As Integer = CntWP - 1 ' If Type = 0 => Reference Index into WayPts Array... else ignored
         Dim GeoResp(5) As String
         GeoResp = GeoCodeRev(True, , NewLat, NewLng)
+        ' On a failed lookup GeoCodeRev has shown its error; the stored point stays as it was.
+        If GeoResp(0) <> "0" Then Exit Sub
         '       Update...        ' Get Address...
         LxRetA.Text = GeoResp(3) : Refresh()
         If Type = 0 Then
