@@ -23,7 +23,7 @@ export http_proxy=http://127.0.0.1:$port
 
 x() { if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-screen 0 1280x1024x24" "$@"; fi; }
 if [ "$mode" = start ]; then
-  x mono 001_GMapsTest/src/bin/Debug/net48/GMapsTest.exe
+  x mono GMapsTest/src/bin/Debug/net48/GMapsTest.exe
 else
   runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
   log=$(mktemp)
