@@ -9,12 +9,12 @@ Public Class Form1
 #Region "=== Form Events"
     '===============================================================================================
     Private Sub GMaps1_GeoResults(ByVal Adjusted As Boolean, ByVal Type As Byte, ByVal IndexWP As Integer, ByVal Address As String, ByVal Latitude As String, ByVal Longitude As String, ByVal Accuracy As String) Handles GMaps1.GeoResults
-        MsgBox("Adjusted: " & Adjusted.ToString & Chr(13) &
-               "Type: " & Type.ToString & Chr(13) &
-               "IndexWP: " & IndexWP.ToString & Chr(13) &
-               "Address: " & Address & Chr(13) &
-               "Latitude: " & Latitude & Chr(13) &
-               "Longitude: " & Longitude & Chr(13) &
+        MsgBox("Adjusted: " & Adjusted.ToString & vbCr &
+               "Type: " & Type.ToString & vbCr &
+               "IndexWP: " & IndexWP.ToString & vbCr &
+               "Address: " & Address & vbCr &
+               "Latitude: " & Latitude & vbCr &
+               "Longitude: " & Longitude & vbCr &
                "Accuracy: " & Accuracy,
                vbOKOnly + vbInformation, Me.Text & " - GeoResults event capture")
     End Sub
@@ -80,7 +80,7 @@ Public Class Form1
     End Sub
 
     Private Sub bCulture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bCulture.Click
-        MsgBox("LanguageTag = " & Globalization.CultureInfo.CurrentCulture.IetfLanguageTag & Chr(13) &
+        MsgBox("LanguageTag = " & Globalization.CultureInfo.CurrentCulture.IetfLanguageTag & vbCr &
                "Dec.Separator = " & Culture_Dec_Separator)
     End Sub
 
@@ -174,9 +174,9 @@ Public Class Form1
             ' InStr returns 0 when the separator is absent, so only one separator can be typed.
             PosPoint = InStr(sender.Text, Culture_Dec_Separator)
             ' A minus sign is accepted only into an empty box. Backspace always passes, and any
-            ' other rejected key is cancelled by setting it to Chr(0).
+            ' other rejected key is cancelled by setting it to vbNullChar.
             If Not (IsNumeric(KeyStr) OrElse (KeyStr = Culture_Dec_Separator And PosPoint = 0) OrElse (KeyStr = "-" And Len(sender.Text) = 0) OrElse KeyStr = ChrW(Keys.Back)) Then
-                e.KeyChar = Chr(0)
+                e.KeyChar = vbNullChar
             End If
         End If
     End Sub
