@@ -18,7 +18,7 @@ Public Class GMaps
     Private RouteBack As Boolean = False ' Last route searched was 'X2My'
     Private Loading As Boolean = True '    Variable to avoid events till fully loaded
     '
-    Private Dec_Separator As Char = CType(CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, Char)
+    Private Dec_Separator As Char = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
     '       Default Parent Form properties, updated on 'LoadGMaps...'
     Private Prev_WinState As FormWindowState
     Private Prev_CtrlBox As Boolean
@@ -148,7 +148,7 @@ Public Class GMaps
                             WP_Count += 1
                             ' The parent total follows the count only while ParentFlag is 1;
                             ' LoadGMaps restores WP_Count from this value.
-                            If ParentFlag = 1 Then WP_FromParent = CType(WP_Count, Byte)
+                            If ParentFlag = 1 Then WP_FromParent = WP_Count
                         Else
                             Places(Type - 1, 0) = Name
                             Places(Type - 1, 1) = PrevAddr(4) '  <<< =Lat, Returns in DS = "."
@@ -157,10 +157,10 @@ Public Class GMaps
                             ' DefPlaces is a bit set: Type 1 sets bit 1 and Type 2 sets bit 2, so
                             ' both give 3. Redefining a place already set leaves the value
                             ' unchanged.
-                            DefPlaces = CType(DefPlaces Or Type, Byte) ' <<< add Places IDs...
+                            DefPlaces = DefPlaces Or Type ' <<< add Places IDs...
                             ' ParentFlag becomes 0 once the user defines anything through the
                             ' buttons, so from then on only parent calls add to PlacesFromParent.
-                            PlacesFromParent = CType(PlacesFromParent Or (Type * ParentFlag), Byte)
+                            PlacesFromParent = PlacesFromParent Or (Type * ParentFlag)
                         End If
                         ' WP_Count was already incremented, so WP_Count - 1 is the new waypoint's
                         ' row; places report -1.
@@ -260,28 +260,28 @@ Public Class GMaps
         Dim DMS, NO_EW As String
         Dim Dec As Double
         Dim Prt, DivD As Double
-        Dim iDeg, iSec As Integer
-        Dim Sec1 As Single
+        Dim iDeg, iMin As Integer
+        Dim Sec As Single
         DMS = ""
         ' Empty, Nothing or one-character input returns "" without parsing.
         If Len(Coord) <= 1 Then Return DMS
         ' Parsing uses the current culture, so Coord must carry the culture's separator. Example:
         ' longitude "-9.141795" gives 9°, then 0.141795 × 60 = 8.5077 gives 8', then 0.5077 × 60 =
         ' 30.462, giving "09° 08' 30.46'' W".
-        Dec = CType(Coord, Double)
+        Dec = Coord
         If Dec < 0 Then
             Dec = Math.Abs(Dec)
             NO_EW = If(vLat, "S", "W")
         Else
             NO_EW = If(vLat, "N", "E")
         End If
-        iDeg = CType(Int(Dec), Integer)
+        iDeg = Int(Dec)
         Prt = Dec - iDeg
         DivD = Prt * 60
-        iSec = CType(Int(DivD), Integer)
-        Prt = DivD - iSec
-        Sec1 = CType(Prt * 60, Single)
-        DMS = Format(iDeg, "00") & "° " & Microsoft.VisualBasic.Right("0" & iSec.ToString, 2) & "' " & Format(Sec1, "00.00") & "'' " & NO_EW
+        iMin = Int(DivD)
+        Prt = DivD - iMin
+        Sec = Prt * 60
+        DMS = Format(iDeg, "00") & "° " & Microsoft.VisualBasic.Right("0" & iMin.ToString, 2) & "' " & Format(Sec, "00.00") & "'' " & NO_EW
         Return DMS
     End Function
     ' GetAdjust - for Adjust the position of a 'Place' or any 'WayPoint', and show the new 'Address' on Form, etc...
@@ -311,11 +311,11 @@ Public Class GMaps
 
 #Region "Buttons' Code"
 
-    Private Sub bAdjustP2_Click(sender As Object, e As EventArgs) Handles BxAdjustP2.Click
+    Private Sub BxAdjustP2_Click(sender As Object, e As EventArgs) Handles BxAdjustP2.Click
         WBrowser.Document.InvokeScript("AdjustP2") : BxAdjustVP.Enabled = True : BxAdjustP2.Enabled = False
     End Sub
     Private Sub BxAdjustVP_Click(sender As Object, e As EventArgs) Handles BxAdjustVP.Click
-        ' EnableBx disables BxAdjustVP again, ending the adjust step that bAdjustP2 started.
+        ' EnableBx disables BxAdjustVP again, ending the adjust step that BxAdjustP2 started.
         WBrowser.Document.InvokeScript("AdjustVP") : EnableBx()
     End Sub
     Private Sub BxGMaps_Click(sender As Object, e As EventArgs) Handles BxGMaps.Click
